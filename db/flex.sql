@@ -210,6 +210,182 @@ CREATE TABLE invoicedetails (
   Synced TINYINT(1) NOT NULL DEFAULT 0
 );
 
+CREATE TABLE customers (
+  CustNo INT AUTO_INCREMENT PRIMARY KEY,
+  Company VARCHAR(100), FirstName VARCHAR(50), LastName VARCHAR(50), A1 VARCHAR(100), A2 VARCHAR(100),
+  City VARCHAR(50), Province VARCHAR(50), PC VARCHAR(20), Country VARCHAR(50)
+);
+
+CREATE TABLE invoices (
+  AutoID INT AUTO_INCREMENT PRIMARY KEY,
+  LedgerID INT, InvDate DATETIME, CustNo INT,
+  ShipToCompany VARCHAR(100), ShipToFirstName VARCHAR(50), ShipToLastName VARCHAR(50), ShipToA1 VARCHAR(100),
+  ShipToA2 VARCHAR(100), ShipToCity VARCHAR(50), ShipToProvince VARCHAR(50), ShipToPC VARCHAR(20), ShipToCountry VARCHAR(50),
+  OrderNo INT, ShippingDate DATETIME, FOB VARCHAR(50), ShipVia VARCHAR(50), Terms VARCHAR(50),
+  Tender1 VARCHAR(50), Tender2 VARCHAR(50), Amount1 DECIMAL(12,4), Amount2 DECIMAL(12,4),
+  Tax1Charge DECIMAL(12,4), Tax2Charge DECIMAL(12,4), Tax1Name VARCHAR(20), Tax2Name VARCHAR(20),
+  Banner VARCHAR(100), Username VARCHAR(50), Station VARCHAR(50), OrderDate DATETIME, BOL INT,
+  DiscountedFor VARCHAR(100), Delivery DECIMAL(12,4), PieceCount DECIMAL(12,4), ShipToPhone VARCHAR(30),
+  DateOrig DATETIME, Auth1 VARCHAR(50), Auth2 VARCHAR(50), OrderType VARCHAR(20), PONo VARCHAR(50),
+  CusChange DECIMAL(12,4), Weight DECIMAL(12,4), SReadNo INT, Printed INT, DiscountedBy VARCHAR(50),
+  SaleType INT, CommUser VARCHAR(50), Layaway TINYINT(1) NOT NULL DEFAULT 0, Deposit DECIMAL(12,4),
+  STot DECIMAL(12,4), GTot DECIMAL(12,4), DAD DECIMAL(12,4), Del TINYINT(1) NOT NULL DEFAULT 0,
+  Cur VARCHAR(3), Rate DECIMAL(12,4), Eml VARCHAR(100),
+  Synced TINYINT(1) NOT NULL DEFAULT 0
+);
+
+CREATE TABLE orders (
+  OrderNo INT PRIMARY KEY,
+  OrderType VARCHAR(20), OrderDate DATETIME, CustNo INT, CompanyName VARCHAR(100), Firstname VARCHAR(50),
+  Lastname VARCHAR(50), A1 VARCHAR(100), A2 VARCHAR(100), City VARCHAR(50), Province VARCHAR(50), PC VARCHAR(20),
+  Country VARCHAR(50), Phone VARCHAR(30), ShippingDate DATETIME, Rental INT, Discount DECIMAL(12,4),
+  Username VARCHAR(50), Station VARCHAR(50), DeliveryFee DECIMAL(12,4), Settled INT, Split INT, TicketID INT,
+  OrdStatus VARCHAR(20), Recalled TINYINT(1) NOT NULL DEFAULT 0, DiscountType INT, Tbl INT, Party INT,
+  PONo VARCHAR(50), ShipToCompany VARCHAR(100), ShipToFirstname VARCHAR(50), ShipToLastname VARCHAR(50),
+  ShipToA1 VARCHAR(100), ShipToA2 VARCHAR(100), ShipToCity VARCHAR(50), ShipToProvince VARCHAR(50),
+  ShipToPC VARCHAR(20), ShipToCountry VARCHAR(50), Terms VARCHAR(50), FOB VARCHAR(50), Tax1Name VARCHAR(20),
+  Tax2Name VARCHAR(20), ShipVia VARCHAR(50), ShippingInstructions VARCHAR(255),
+  Completed TINYINT(1) NOT NULL DEFAULT 0, RecalledBy VARCHAR(50), OriginalUser VARCHAR(50),
+  Cancelled TINYINT(1) NOT NULL DEFAULT 0, DateOrig DATETIME, LastMod DATETIME, Banner INT, SReadNo INT,
+  DDor TINYINT(1) NOT NULL DEFAULT 0, DAD DECIMAL(12,4), Eml VARCHAR(100), ReceiveDate DATETIME,
+  ReceiveUser VARCHAR(50),
+  Synced TINYINT(1) NOT NULL DEFAULT 0
+);
+
+CREATE TABLE orderdetails (
+  AutoID INT AUTO_INCREMENT PRIMARY KEY,
+  OrderNo INT, QtyOrdered DECIMAL(12,4), QtyShipped DECIMAL(12,4), SKU VARCHAR(18), Description VARCHAR(255),
+  SerialNo VARCHAR(50), SupplierNo INT, Rental TINYINT(1) NOT NULL DEFAULT 0, Price DECIMAL(12,4),
+  Tax1Charge DECIMAL(12,4), Tax2Charge DECIMAL(12,4), Discounted DECIMAL(12,4),
+  SoldOnPromo TINYINT(1) NOT NULL DEFAULT 0, Weight INT, Cost DECIMAL(12,4), OnHand INT,
+  Coupon TINYINT(1) NOT NULL DEFAULT 0, Membership TINYINT(1) NOT NULL DEFAULT 0, PriceEdit DECIMAL(12,4),
+  PriceMerge TINYINT(1) NOT NULL DEFAULT 0, ScanIndex INT, PrimaryItem TINYINT(1) NOT NULL DEFAULT 0,
+  Filled TINYINT(1) NOT NULL DEFAULT 0, Completed TINYINT(1) NOT NULL DEFAULT 0, OrigPrice DECIMAL(12,4),
+  LP INT, Batch INT, OnTender TINYINT(1) NOT NULL DEFAULT 0, Unit VARCHAR(20), SD TINYINT(1) NOT NULL DEFAULT 0,
+  UnitQty DECIMAL(12,4), Rate DECIMAL(12,4), ModelNo VARCHAR(50), ListPrice DECIMAL(12,4), LCom VARCHAR(255),
+  TndrType VARCHAR(20), QtySold DECIMAL(12,4), UnitType INT, TaxRate1 DECIMAL(12,4), TaxRate2 DECIMAL(12,4),
+  DiscPercent DECIMAL(12,4), LNo INT, `Grouping` INT, MM INT, Del TINYINT(1) NOT NULL DEFAULT 0,
+  Synced TINYINT(1) NOT NULL DEFAULT 0
+);
+
+CREATE TABLE servicetickets (
+  TicketID INT PRIMARY KEY,
+  OrderNo INT
+);
+
+-- The Flex tables: the copies that the transfers move the records into.
+CREATE TABLE flex_invoices LIKE invoices;
+CREATE TABLE flex_invoicedetails LIKE invoicedetails;
+CREATE TABLE flex_orders LIKE orders;
+CREATE TABLE flex_orderdetails LIKE orderdetails;
+CREATE TABLE flex_timecards LIKE timecards;
+CREATE TABLE flex_sreads LIKE sreads;
+
+CREATE PROCEDURE usp_SelectInvoiceByID(ID INT)
+  SELECT i.*, c.Company, c.FirstName, c.LastName, c.A1, c.A2, c.City, c.Province, c.PC, c.Country
+  FROM invoices i LEFT JOIN customers c ON c.CustNo = i.CustNo WHERE i.AutoID = ID;
+
+CREATE PROCEDURE usp_SelectInvoiceDetails(id INT)
+  SELECT * FROM invoicedetails WHERE InvoiceNo = id ORDER BY AutoID;
+
+CREATE PROCEDURE usp_InsertOrder(iOrderNo INT, iOrderType VARCHAR(20), iOrderDate DATETIME, iCustNo INT,
+  iCompany VARCHAR(100), iFirstname VARCHAR(50), iLastname VARCHAR(50), iA1 VARCHAR(100), iA2 VARCHAR(100),
+  iCity VARCHAR(50), iProvince VARCHAR(50), PC VARCHAR(20), iCountry VARCHAR(50), iPhone VARCHAR(30),
+  iShippingDate DATETIME, iRental INT, iDiscount DECIMAL(12,4), iUserName VARCHAR(50), iStation VARCHAR(50),
+  iDeliveryFee DECIMAL(12,4), iSettled INT, iSplit INT, iTicketID INT, iStatus VARCHAR(20), iRecalled TINYINT,
+  iDiscountType INT, iTableNo INT, iPartyNo INT, iPONo VARCHAR(50), iShipCompany VARCHAR(100),
+  iShipFN VARCHAR(50), iShipLN VARCHAR(50), iShipA1 VARCHAR(100), iShipA2 VARCHAR(100), iShipCity VARCHAR(50),
+  iShipProv VARCHAR(50), iShipPC VARCHAR(20), iTerms VARCHAR(50), iTax1Name VARCHAR(20), iTax2Name VARCHAR(20),
+  iShipVia VARCHAR(50), iFOB VARCHAR(50), iShipCountry VARCHAR(50), iShipInstructions VARCHAR(255),
+  iDateOrig DATETIME, iLastMod DATETIME, iBanner INT, iSReadNo INT, iDDor TINYINT, iDAD DECIMAL(12,4),
+  iEml VARCHAR(100), iReceiveDate DATETIME, iReceiveUser VARCHAR(50))
+  INSERT INTO orders (OrderNo, OrderType, OrderDate, CustNo, CompanyName, Firstname, Lastname, A1, A2, City,
+    Province, PC, Country, Phone, ShippingDate, Rental, Discount, Username, Station, DeliveryFee, Settled, Split,
+    TicketID, OrdStatus, Recalled, DiscountType, Tbl, Party, PONo, ShipToCompany, ShipToFirstname,
+    ShipToLastname, ShipToA1, ShipToA2, ShipToCity, ShipToProvince, ShipToPC, Terms, Tax1Name, Tax2Name, ShipVia,
+    FOB, ShipToCountry, ShippingInstructions, DateOrig, LastMod, Banner, SReadNo, DDor, DAD, Eml, ReceiveDate,
+    ReceiveUser)
+  VALUES (iOrderNo, iOrderType, iOrderDate, iCustNo, iCompany, iFirstname, iLastname, iA1, iA2, iCity,
+    iProvince, PC, iCountry, iPhone, iShippingDate, iRental, iDiscount, iUserName, iStation, iDeliveryFee, iSettled,
+    iSplit, iTicketID, iStatus, iRecalled, iDiscountType, iTableNo, iPartyNo, iPONo, iShipCompany, iShipFN,
+    iShipLN, iShipA1, iShipA2, iShipCity, iShipProv, iShipPC, iTerms, iTax1Name, iTax2Name, iShipVia, iFOB,
+    iShipCountry, iShipInstructions, iDateOrig, iLastMod, iBanner, iSReadNo, iDDor, iDAD, iEml, iReceiveDate,
+    iReceiveUser);
+
+CREATE PROCEDURE usp_InsertOrderDetail(iOrderNo INT, iQTYOrdered DECIMAL(12,4), iQTYShipped DECIMAL(12,4),
+  iSKU VARCHAR(18), iDescription VARCHAR(255), iSerialNo VARCHAR(50), iSupplierNo INT, iRental TINYINT,
+  iPrice DECIMAL(12,4), iTax1 DECIMAL(12,4), iTax2 DECIMAL(12,4), iDiscounted DECIMAL(12,4), iSoldOnPromo TINYINT,
+  iWeight INT, iCost DECIMAL(12,4), iOnHand INT, iCoupon TINYINT, iMembership TINYINT, iPriceEdit DECIMAL(12,4),
+  iPriceMerge TINYINT, iScanIndex INT, iPrimaryItem TINYINT, iFilled TINYINT, iOrigPrice DECIMAL(12,4), iLP INT,
+  iBatch INT, iOnTender TINYINT, iUnit VARCHAR(20), iSD TINYINT, iUnitQty DECIMAL(12,4), iRate DECIMAL(12,4),
+  iModelNo VARCHAR(50), iListPrice DECIMAL(12,4), iLCom VARCHAR(255), iTndrType VARCHAR(20),
+  iQtySold DECIMAL(12,4), iUnitType INT, iTaxRate1 DECIMAL(12,4), iTaxRate2 DECIMAL(12,4),
+  iDiscPercent DECIMAL(12,4), iLNo INT, iGrouping INT, iMM INT)
+  INSERT INTO orderdetails (OrderNo, QtyOrdered, QtyShipped, SKU, Description, SerialNo, SupplierNo, Rental,
+    Price, Tax1Charge, Tax2Charge, Discounted, SoldOnPromo, Weight, Cost, OnHand, Coupon, Membership, PriceEdit,
+    PriceMerge, ScanIndex, PrimaryItem, Filled, OrigPrice, LP, Batch, OnTender, Unit, SD, UnitQty, Rate, ModelNo,
+    ListPrice, LCom, TndrType, QtySold, UnitType, TaxRate1, TaxRate2, DiscPercent, LNo, `Grouping`, MM)
+  VALUES (iOrderNo, iQTYOrdered, iQTYShipped, iSKU, iDescription, iSerialNo, iSupplierNo, iRental, iPrice, iTax1,
+    iTax2, iDiscounted, iSoldOnPromo, iWeight, iCost, iOnHand, iCoupon, iMembership, iPriceEdit, iPriceMerge,
+    iScanIndex, iPrimaryItem, iFilled, iOrigPrice, iLP, iBatch, iOnTender, iUnit, iSD, iUnitQty, iRate, iModelNo,
+    iListPrice, iLCom, iTndrType, iQtySold, iUnitType, iTaxRate1, iTaxRate2, iDiscPercent, iLNo, iGrouping, iMM);
+
+CREATE PROCEDURE usp_UpdateServiceTicketOrder(iTicketID INT, iOrderNo INT)
+  UPDATE servicetickets SET OrderNo = iOrderNo WHERE TicketID = iTicketID;
+
+CREATE PROCEDURE usp_SelectAllOrders()
+  SELECT * FROM orders ORDER BY OrderNo;
+
+CREATE PROCEDURE usp_SelectOrderByNumber(ID INT)
+  SELECT * FROM orders WHERE OrderNo = ID;
+
+CREATE PROCEDURE usp_SelectOrderDetailsByOrderID(id INT)
+  SELECT * FROM orderdetails WHERE OrderNo = id ORDER BY AutoID;
+
+CREATE PROCEDURE usp_SelectOrderDetailByID(iID INT)
+  SELECT * FROM orderdetails WHERE AutoID = iID;
+
+CREATE PROCEDURE usp_SelectOrderDetails(iID INT)
+  SELECT * FROM orderdetails WHERE OrderNo = iID AND Del = 0 ORDER BY AutoID;
+
+CREATE PROCEDURE usp_SelectAllOrderDetails(iID INT)
+  SELECT * FROM orderdetails WHERE OrderNo = iID ORDER BY AutoID;
+
+-- The records not yet synced, and the transfer of one record by its key into its Flex table.
+CREATE PROCEDURE usp_SelectNonSyncedInvoices() SELECT * FROM invoices WHERE Synced = 0 ORDER BY AutoID;
+CREATE PROCEDURE usp_SelectNonSyncedInvoiceDetails() SELECT * FROM invoicedetails WHERE Synced = 0 ORDER BY AutoID;
+CREATE PROCEDURE usp_SelectNonSyncedOrders() SELECT * FROM orders WHERE Synced = 0 ORDER BY OrderNo;
+CREATE PROCEDURE usp_SelectNonSyncedOrderDetails() SELECT * FROM orderdetails WHERE Synced = 0 ORDER BY AutoID;
+CREATE PROCEDURE usp_SelectNonSyncedTCs() SELECT * FROM timecards WHERE Synced = 0 ORDER BY AutoID;
+CREATE PROCEDURE usp_SelectNonSyncedSReads() SELECT * FROM sreads WHERE Synced = 0 ORDER BY AutoID;
+
+DELIMITER //
+CREATE PROCEDURE usp_TransferInvoice(iID INT) BEGIN
+  INSERT INTO flex_invoices SELECT * FROM invoices WHERE AutoID = iID;
+  UPDATE invoices SET Synced = 1 WHERE AutoID = iID;
+END //
+CREATE PROCEDURE usp_TransferInvoiceDetail(iID INT) BEGIN
+  INSERT INTO flex_invoicedetails SELECT * FROM invoicedetails WHERE AutoID = iID;
+  UPDATE invoicedetails SET Synced = 1 WHERE AutoID = iID;
+END //
+CREATE PROCEDURE usp_TransferOrder(iID INT) BEGIN
+  INSERT INTO flex_orders SELECT * FROM orders WHERE OrderNo = iID;
+  UPDATE orders SET Synced = 1 WHERE OrderNo = iID;
+END //
+CREATE PROCEDURE usp_TransferOrderDetail(iID INT) BEGIN
+  INSERT INTO flex_orderdetails SELECT * FROM orderdetails WHERE AutoID = iID;
+  UPDATE orderdetails SET Synced = 1 WHERE AutoID = iID;
+END //
+CREATE PROCEDURE usp_TransferTC(iID INT) BEGIN
+  INSERT INTO flex_timecards SELECT * FROM timecards WHERE AutoID = iID;
+  UPDATE timecards SET Synced = 1 WHERE AutoID = iID;
+END //
+CREATE PROCEDURE usp_TransferSRead(iID INT) BEGIN
+  INSERT INTO flex_sreads SELECT * FROM sreads WHERE AutoID = iID;
+  UPDATE sreads SET Synced = 1 WHERE AutoID = iID;
+END //
+DELIMITER ;
+
 CREATE TABLE sysdefaults (
   ID INT PRIMARY KEY,
   MailingAddressForCharge TINYINT(1) NOT NULL DEFAULT 0,

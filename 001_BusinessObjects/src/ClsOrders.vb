@@ -816,6 +816,7 @@ Public Class ClsOrders
             cmd.CommandText = "usp_SelectOrderByNumber"
             conn.Open()
             cmd.Connection = conn
+            cmd.Parameters.Clear()
             cmd.Parameters.Add("ID", MySqlDbType.Int32).Value = id
             ' Clear removes rows from every table in the shared ds before the new fill.
             ds.Clear()

@@ -2441,7 +2441,7 @@ Public Class ClsSysDefaults
             Dim nullHelper As New ClsNullRowHelper
             ds = GetDataSet()
             For Each myDR In ds.Tables(0).Rows
-                ssd.TikTag = myDR("EmlPkg").ToString
+                ssd.sdEmlPkg = nullHelper.Bool(myDR, "EmlPkg")
             Next
             Return ssd
         Catch ex As Exception

@@ -377,6 +377,7 @@ Partial Class FrmFlexConsole
         '
         'NotifyIcon1
         '
+        Me.NotifyIcon1.ContextMenuStrip = Me.ContextMenuStrip
         Me.NotifyIcon1.Icon = CType(resources.GetObject("NotifyIcon1.Icon"), System.Drawing.Icon)
         Me.NotifyIcon1.Text = "ElroNix Connect: Flex Console"
         Me.NotifyIcon1.Visible = True

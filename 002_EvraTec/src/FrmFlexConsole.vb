@@ -177,7 +177,7 @@ Public Class FrmFlexConsole
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub TspExit_Click(sender As System.Object, e As System.EventArgs) Handles tspExit.Click
+    Private Sub TspExit_Click(sender As System.Object, e As System.EventArgs) Handles tspExit.Click, tsExit.Click
         On Error Resume Next
         ' Disposing the icon first removes it from the notification area before the process ends.
         NotifyIcon1.Dispose() ' dispose notifyIcon
@@ -437,9 +437,10 @@ Public Class FrmFlexConsole
                 Dim ClsFlex As New ClsFlex(myConnString) ' instantiate Flex class
                 ClsFlex.SyncInvoices() ' call invoice sync
                 evntdesc = "Successful" ' store the event description
-                ' The event is recorded only after the sync returns without throwing. RecordEvent
-                ' catches its own errors, so a failure to write the log does not turn a completed
-                ' transfer into an "Unsuccessful" status.
+                ' The success event is recorded only after the sync returns without throwing; a
+                ' failed sync records its own event in the catch below. RecordEvent catches its
+                ' own errors, so a failure to write the log does not turn a completed transfer into
+                ' an "Unsuccessful" status.
                 Call RecordEvent() ' call record event subroutine
                 Cursor = Cursors.Default ' restore cursor
                 statusbarlbl.Font = New Font("Arial", 9, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte)) ' change the font before writing to the status bar
@@ -455,6 +456,7 @@ Public Class FrmFlexConsole
             Catch ex As Exception
                 ' update the event description
                 evntdesc = "Failed"
+                Call RecordEvent() ' call record event subroutine
                 Cursor = Cursors.Default ' restore cursor
                 statusbarlbl.Font = New Font("Arial", 9, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte)) ' change the font before writing to the status bar
                 statusbarlbl.ForeColor = Color.DarkRed
@@ -492,6 +494,7 @@ Public Class FrmFlexConsole
             Catch ex As Exception
                 ' update the event description
                 evntdesc = "Failed"
+                Call RecordEvent() ' call record event subroutine
                 Cursor = Cursors.Default ' restore cursor
                 statusbarlbl.Font = New Font("Arial", 9, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte)) ' change the font before writing to the status bar
                 statusbarlbl.ForeColor = Color.DarkRed
@@ -529,6 +532,7 @@ Public Class FrmFlexConsole
             Catch ex As Exception
                 ' update the event description
                 evntdesc = "Failed"
+                Call RecordEvent() ' call record event subroutine
                 Cursor = Cursors.Default ' restore cursor
                 statusbarlbl.Font = New Font("Arial", 9, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte)) ' change the font before writing to the status bar
                 ' A failed sales order transfer is reported only on the status bar. No prompt is
@@ -567,6 +571,7 @@ Public Class FrmFlexConsole
             Catch ex As Exception
                 ' update the event description
                 evntdesc = "Failed"
+                Call RecordEvent() ' call record event subroutine
                 Cursor = Cursors.Default ' restore cursor
                 statusbarlbl.Font = New Font("Arial", 9, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte)) ' change the font before writing to the status bar
                 ' As with sales orders, a failed order detail transfer only changes the status bar
@@ -605,6 +610,7 @@ Public Class FrmFlexConsole
             Catch ex As Exception
                 ' update the event description
                 evntdesc = "Failed"
+                Call RecordEvent() ' call record event subroutine
                 Cursor = Cursors.Default ' restore cursor
                 statusbarlbl.Font = New Font("Arial", 9, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte)) ' change the font before writing to the status bar
                 statusbarlbl.ForeColor = Color.DarkRed
@@ -642,6 +648,7 @@ Public Class FrmFlexConsole
             Catch ex As Exception
                 ' update the event description
                 evntdesc = "Failed"
+                Call RecordEvent() ' call record event subroutine
                 Cursor = Cursors.Default ' restore cursor
                 statusbarlbl.Font = New Font("Arial", 9, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte)) ' change the font before writing to the status bar
                 statusbarlbl.ForeColor = Color.DarkRed

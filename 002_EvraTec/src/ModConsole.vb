@@ -27,7 +27,7 @@ Module ModConsole
                                     ByVal unusedFlag As Boolean, ByVal unusedValue As Integer, ByVal topMost As Boolean) As Boolean
         Using prompt As New Form With {.Text = caption, .TopMost = topMost, .AutoSize = True, .AutoSizeMode = AutoSizeMode.GrowAndShrink,
                                        .FormBorderStyle = FormBorderStyle.FixedDialog, .StartPosition = FormStartPosition.CenterScreen}
-            Dim panel As New FlowLayoutPanel With {.FlowDirection = FlowDirection.TopDown, .AutoSize = True, .Padding = New Padding(12)}
+            Dim panel As New FlowLayoutPanel With {.FlowDirection = FlowDirection.TopDown, .WrapContents = False, .AutoSize = True, .Padding = New Padding(12)}
             Dim button1 As New Button With {.Text = button1Text, .DialogResult = DialogResult.OK}
             panel.Controls.Add(New Label With {.Text = message, .AutoSize = True, .MaximumSize = New Size(420, 0)})
             panel.Controls.Add(button1)
