@@ -26,6 +26,19 @@ Module TestDb
         Return CStr(Sql("SELECT Description FROM events ORDER BY AutoID DESC LIMIT 1"))
     End Function
 
+    ''' <summary>
+    ''' Lets the window manager and the form handle their messages until done gives True, for at
+    ''' most five seconds; returns done's last answer.
+    ''' </summary>
+    Public Function WaitFor(ByVal done As Func(Of Boolean)) As Boolean
+        For i As Integer = 1 To 100
+            Application.DoEvents()
+            If done() Then Return True
+            Threading.Thread.Sleep(50)
+        Next
+        Return done()
+    End Function
+
     Public Function StartConsole() As EvraTec.FrmFlexConsole
         Dim console As New EvraTec.FrmFlexConsole
         console.Show()

@@ -797,7 +797,8 @@ Public Class ClsOrders
             cmd.Connection = conn
             da.SelectCommand = cmd
             ' Fills the instance-level ds, the same DataSet object that GetOrderByNumber fills and
-            ' returns.
+            ' returns, so its rows from an earlier call are removed first.
+            ds.Clear()
             da.Fill(ds)
             conn.Close()
             Return ds
