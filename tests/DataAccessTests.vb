@@ -15,6 +15,7 @@ Public Class DataAccessTests
         Assert.ThrowsAny(Of MySqlException)(Sub() da.PerformCommandTrans("INSERT INTO events (Description) VALUES (@d)", CommandType.Text,
             insert("kept?")(0), {"INSERT INTO no_such_table VALUES (1)"}, types, New Array() {Nothing}))
         Assert.Equal(before + 2, Sql("SELECT COUNT(*) FROM events"))
+        Sql("DELETE FROM events WHERE UserInit IS NULL")
     End Sub
 
     <Fact>
