@@ -37,6 +37,9 @@ Public Class ControlTests
                 Invoke(trayIcon, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
             Assert.True(console.Visible)
             Assert.Equal(FormWindowState.Normal, console.WindowState)
+            ' Mono finalizes a tray icon disposed with its balloon shown again at exit, once its
+            ' display is gone; hiding it first lets the run end cleanly.
+            trayIcon.Visible = False
         End Using
     End Sub
 
@@ -59,6 +62,7 @@ Public Class ControlTests
 
     <Fact>
     Public Sub TheRecordCountFollowsTheLogFilter()
+        Call New BusinessObjects.ClsEvent(ConnString).Insert("TST", "TST", "Test", "Flex", "Filtered out")
         Using console = StartConsole()
             console.TabControl1.SelectedIndex = 1
             Application.DoEvents()
