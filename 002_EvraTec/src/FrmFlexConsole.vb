@@ -535,8 +535,8 @@ Public Class FrmFlexConsole
                 Call RecordEvent() ' call record event subroutine
                 Cursor = Cursors.Default ' restore cursor
                 statusbarlbl.Font = New Font("Arial", 9, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte)) ' change the font before writing to the status bar
-                ' A failed sales order transfer is reported only on the status bar. No prompt is
-                ' raised here, unlike the invoice, time clock and SRead transfers.
+                ' A failed sales order transfer is logged and reported on the status bar. No prompt
+                ' is raised here, unlike the invoice, time clock and SRead transfers.
                 statusbarlbl.ForeColor = Color.DarkRed
                 ' update status bar label
                 statusbarlbl.Text = evntmethod + " Sales Orders " + "Transfer Unsuccessful"
@@ -574,8 +574,8 @@ Public Class FrmFlexConsole
                 Call RecordEvent() ' call record event subroutine
                 Cursor = Cursors.Default ' restore cursor
                 statusbarlbl.Font = New Font("Arial", 9, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte)) ' change the font before writing to the status bar
-                ' As with sales orders, a failed order detail transfer only changes the status bar
-                ' and raises no prompt.
+                ' As with sales orders, a failed order detail transfer is logged and changes the
+                ' status bar but raises no prompt.
                 statusbarlbl.ForeColor = Color.DarkRed
                 ' update status bar label
                 statusbarlbl.Text = evntmethod + " Sales Order Details " + "Transfer Unsuccessful"
