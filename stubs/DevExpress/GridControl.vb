@@ -9,11 +9,11 @@ Namespace XtraGrid
         Public Property MainView As BaseView
         Public ReadOnly Property ViewCollection As New List(Of BaseView)
 
-        Public Sub New()
-            Me.ReadOnly = True
-            AllowUserToAddRows = False
-            AllowUserToDeleteRows = False
-        End Sub
+        Private ReadOnly Property View As Views.Grid.GridView
+            Get
+                Return TryCast(MainView, Views.Grid.GridView)
+            End Get
+        End Property
 
         ''' <summary>
         ''' The grid makes its columns again when it is first shown; each new column gets the
@@ -21,25 +21,22 @@ Namespace XtraGrid
         ''' </summary>
         Protected Overrides Sub OnColumnAdded(ByVal e As DataGridViewColumnEventArgs)
             MyBase.OnColumnAdded(e)
-            Dim view = TryCast(MainView, Views.Grid.GridView)
-            If view IsNot Nothing Then view.Columns.Restore(e.Column)
+            If View IsNot Nothing Then View.Columns.Restore(e.Column)
         End Sub
 
         Protected Overrides Sub OnDataBindingComplete(ByVal e As DataGridViewBindingCompleteEventArgs)
             MyBase.OnDataBindingComplete(e)
-            Dim view = TryCast(MainView, Views.Grid.GridView)
-            If view IsNot Nothing AndAlso view.bestFit Then AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells)
+            If View IsNot Nothing AndAlso View.bestFit Then AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells)
         End Sub
 
         Protected Overrides Sub OnColumnHeaderMouseClick(ByVal e As DataGridViewCellMouseEventArgs)
             MyBase.OnColumnHeaderMouseClick(e)
-            Dim view = TryCast(MainView, Views.Grid.GridView)
-            If view Is Nothing Then Return
+            If View Is Nothing Then Return
             Dim column As String = Columns(e.ColumnIndex).DataPropertyName
             Dim menu As New ContextMenuStrip
-            menu.Items.Add("(All)", Nothing, Sub() view.ActiveFilterString = "")
-            For Each value In view.ColumnValues(column)
-                menu.Items.Add(value.ToString, Nothing, Sub() view.ActiveFilterString = view.FilterFor(column, value))
+            menu.Items.Add("(All)", Nothing, Sub() View.ActiveFilterString = "")
+            For Each value In View.ColumnValues(column)
+                menu.Items.Add(value.ToString, Nothing, Sub() View.ActiveFilterString = View.FilterFor(column, value))
             Next
             menu.Show(Me, PointToClient(Cursor.Position))
         End Sub
