@@ -43,6 +43,15 @@ Public Class ControlTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AShutdownIsNotCancelled()
+        Using console = StartConsole()
+            Dim closing As New FormClosingEventArgs(CloseReason.WindowsShutDown, False)
+            GetType(Form).GetMethod("OnFormClosing", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(console, {closing})
+            Assert.False(closing.Cancel)
+        End Using
+    End Sub
+
     <Theory>
     <InlineData("tspExit")>
     <InlineData("tsExit")>

@@ -76,14 +76,14 @@ Public Class InvoiceTests
         Sql("DELETE FROM invoicedetails")
         Sql("DELETE FROM customers")
         Sql("INSERT INTO customers (CustNo, Company, FirstName, City) VALUES (@p0, @p1, @p2, @p3)", 41, "Acme", "Ann", "Halifax")
-        Sql("INSERT INTO invoices (AutoID, CustNo, ShipToCity, Tax2Name, CusChange, GTot, Layaway) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6)",
-            9, 41, "Truro", "PST", 1.5D, 99.95D, True)
+        Sql("INSERT INTO invoices (AutoID, CustNo, ShipToCity, Tax2Name, CusChange, GTot, Layaway, Discount) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7)",
+            9, 41, "Truro", "PST", 1.5D, 99.95D, True, 2.5D)
         Sql("INSERT INTO invoicedetails (InvoiceNo, SKU) VALUES (@p0, @p1), (@p0, @p2), (@p3, @p1)", 9, "A", "B", 10)
 
         Dim invoice = New ClsInvoice(ConnString).GetSingleItemByInvID(9)
         Assert.Equal({9, 41}, {invoice.InvAutoID, invoice.CustomerNum})
         Assert.Equal({"Acme", "Ann", "Halifax", "Truro", "PST"}, {invoice.cCompany, invoice.cFirstname, invoice.cCity, invoice.ShipToCityGS, invoice.TaxName2})
-        Assert.Equal({1.5D, 99.95D}, {invoice.invChng, invoice.invTot})
+        Assert.Equal({1.5D, 99.95D, 2.5D}, {invoice.invChng, invoice.invTot, invoice.InvDiscount})
         Assert.True(invoice.invLayaway)
         Assert.Equal({"A", "B"}, New ClsInvoiceDetails(ConnString).GetDataSet(9).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) r("SKU")))
 
@@ -99,7 +99,7 @@ Public Class OrderTests
 
     Private Shared Function NewOrder(ByVal shipDate As String) As ClsOrders
         Return New ClsOrders(ConnString) With {.OrderNumber = 77, .ordType = "Sale", .ordDate = "2026-03-05 14:30:00", .orderShipDate = shipDate,
-                                               .Company = "Acme", .Postal = "B3H 1A1", .ShipToCity = "Truro", .orderTicketID = 12, .orderDiscount = 1.25D}
+                                               .Company = "Acme", .Postal = "B3H 1A1", .ShipToCity = "Truro", .orderTicketID = 12, .orderDiscount = 1.25D, .orderSplit = 3}
     End Function
 
     <Fact>
@@ -117,9 +117,12 @@ Public Class OrderTests
         Assert.Equal(New Date(2026, 3, 9), CDate(order.orderShipDate))
         Assert.Equal({12, 77}, {order.orderTicketID, CInt(Sql("SELECT OrderNo FROM servicetickets WHERE TicketID = @p0", 12))})
         Assert.Equal(1.25D, order.orderDiscount)
+        Assert.Equal(3, CInt(Sql("SELECT Split FROM orders WHERE OrderNo = @p0", 77)))
         Assert.Equal(1, orders.GetDataSet().Tables(0).Rows.Count)
         Assert.Equal(1, orders.GetOrderByNumber("77").Tables(0).Rows.Count)
         Assert.Equal(1, orders.GetOrderByNumber("77").Tables(0).Rows.Count)
+        Dim conn = DirectCast(GetType(ClsOrders).GetField("conn", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(orders), MySql.Data.MySqlClient.MySqlConnection)
+        Assert.Equal(ConnectionState.Closed, conn.State)
         Assert.Equal(2, orders.GetOrderDetails(77).Tables(0).Rows.Count)
         Assert.Equal(2, orders.GetOrderDetails(77).Tables(0).Rows.Count)
 
@@ -144,5 +147,15 @@ Public Class OrderTests
         Assert.Equal(0L, Sql("SELECT COUNT(*) FROM orders"))
         Assert.Equal(0L, Sql("SELECT COUNT(*) FROM orderdetails"))
         Assert.Null(orders.GetOrderByID(404))
+    End Sub
+End Class
+
+Public Class SysReadTests
+    <Fact>
+    Public Sub AReadingKeepsTheCentsOfItsAmounts()
+        Dim ctor = GetType(ClsSysRead).GetConstructors().Single(Function(c) c.GetParameters().Length > 1)
+        Dim reading = DirectCast(ctor.Invoke(ctor.GetParameters().Select(Function(p) If(p.ParameterType Is GetType(Decimal), CObj(12.34D),
+                                 If(p.ParameterType Is GetType(Integer), CObj(0), CObj("")))).ToArray()), ClsSysRead)
+        Assert.Equal(New Decimal() {12.34D, 12.34D}, New Decimal() {reading.srTaxSales, reading.srDeferedGC})
     End Sub
 End Class

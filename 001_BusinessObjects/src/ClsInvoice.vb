@@ -444,16 +444,11 @@ Public Class ClsInvoice
             Chng = Value
         End Set
     End Property
-    ''' <summary>
-    ''' The backing field Wt is Decimal but this property is Integer, so the getter rounds to
-    ''' nearest, ties to even. A stored 2.5 reads back as 2 and 3.5 as 4. Any fractional weight is
-    ''' lost on the way out.
-    ''' </summary>
-    Public Property InvWt() As Integer
+    Public Property InvWt() As Decimal
         Get
             Return Wt
         End Get
-        Set(ByVal Value As Integer)
+        Set(ByVal Value As Decimal)
             Wt = Value
         End Set
     End Property
@@ -739,8 +734,6 @@ Public Class ClsInvoice
         Me.invChng = Chng
         Me.InvNoPrnt = NoPrnt
         Me.InvDiscountedBy = DiscBy
-        ' InvWt is Integer, so a Decimal weight passed in is rounded here before it reaches the
-        ' Decimal field.
         Me.InvWt = Wt
         Me.cCompany = company
         Me.cFirstname = firstname
@@ -822,7 +815,9 @@ Public Class ClsInvoice
                 myInvoice.InvStation = myRow("Station").ToString
                 myInvoice.InvOrderDate = myRow("OrderDate").ToString
                 myInvoice.InvBOL = nullHelper.Int(myRow, "BOL")
+                myInvoice.InvDiscount = nullHelper.Dec(myRow, "Discount")
                 myInvoice.InvDiscountedFor = myRow("DiscountedFor").ToString
+                myInvoice.invProjectTitle = myRow("ProjectTitle").ToString
                 myInvoice.InvDelivery = nullHelper.Dec(myRow, "Delivery")
                 myInvoice.invPieceCount = nullHelper.Dec(myRow, "PieceCount")
                 myInvoice.invShipToPhone = myRow("ShipToPhone").ToString
@@ -836,9 +831,7 @@ Public Class ClsInvoice
                 myInvoice.invOType = myRow("OrderType").ToString
                 myInvoice.invPONo = myRow("PONo").ToString
                 myInvoice.invChng = nullHelper.Dec(myRow, "CusChange")
-                ' The value goes through nullHelper.Int into the Integer InvWt, so weight is
-                ' whole-numbered on load as well.
-                myInvoice.InvWt = nullHelper.Int(myRow, "weight")
+                myInvoice.InvWt = nullHelper.Dec(myRow, "weight")
                 myInvoice.InvSRNo = nullHelper.Int(myRow, "SReadNo")
                 myInvoice.InvNoPrnt = nullHelper.Int(myRow, "Printed")
                 myInvoice.InvDiscountedBy = myRow("DiscountedBy").ToString

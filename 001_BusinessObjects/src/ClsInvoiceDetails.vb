@@ -508,6 +508,8 @@ Public Class ClsInvoiceDetails
         Catch myEx As Exception
             Throw myEx
 
+        Finally
+            conn.Close()
 
         End Try
 

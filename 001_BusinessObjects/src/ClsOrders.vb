@@ -439,7 +439,7 @@ Public Class ClsOrders
             arParams(18) = New MySqlParameter("iStation", order.orderStation)
             arParams(19) = New MySqlParameter("iDeliveryFee", order.ordDeliveryFee)
             arParams(20) = New MySqlParameter("iSettled", order.orderSettled)
-            arParams(21) = New MySqlParameter("iSplit", order.OrderNumber)
+            arParams(21) = New MySqlParameter("iSplit", order.orderSplit)
             arParams(22) = New MySqlParameter("iTicketID", order.orderTicketID)
             arParams(23) = New MySqlParameter("iStatus", order.orderStatus)
             arParams(24) = New MySqlParameter("iRecalled", order.orderRecalled)
@@ -804,6 +804,8 @@ Public Class ClsOrders
             Return ds
         Catch ex As Exception
             Throw ex
+        Finally
+            conn.Close()
         End Try
     End Function
 
@@ -826,6 +828,8 @@ Public Class ClsOrders
             Return ds
         Catch ex As Exception
             Throw ex
+        Finally
+            conn.Close()
         End Try
     End Function
 

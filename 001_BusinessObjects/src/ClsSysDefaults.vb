@@ -2208,8 +2208,8 @@ Public Class ClsSysDefaults
                 ' of its arguments and not beside iPOUoM.
                 ssd.sdAltPOUoM = nullHelper.Int(myDR, "POAltUOM")
                 ssd.TikTag = myDR("TikTag").ToString
-                ssd.sdFBSnapIn = CBool(myDR("FBSnapIn").ToString())
-                ssd.sdFBGrSlip = CBool(myDR("FBGrSlip").ToString())
+                ssd.sdFBSnapIn = nullHelper.Bool(myDR, "FBSnapIn")
+                ssd.sdFBGrSlip = nullHelper.Bool(myDR, "FBGrSlip")
                 ssd.UpdateKitPricing = nullHelper.Bool(myDR, "UpdateKitPricing")
                 ssd.POMod = nullHelper.Bool(myDR, "POMod")
                 ssd.UomDis = nullHelper.Bool(myDR, "UoMDis")

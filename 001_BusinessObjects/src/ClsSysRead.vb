@@ -291,12 +291,12 @@ Public Class ClsSysRead
         End Set
     End Property
 
-    Public Property srTaxSales() As Integer
+    Public Property srTaxSales() As Decimal
         Get
             Return (taxSales)
         End Get
 
-        Set(ByVal val As Integer)
+        Set(ByVal val As Decimal)
             taxSales = val
         End Set
     End Property
@@ -328,12 +328,12 @@ Public Class ClsSysRead
         End Set
     End Property
 
-    Public Property srDeferedGC() As Integer
+    Public Property srDeferedGC() As Decimal
         Get
             Return (deferedGC)
         End Get
 
-        Set(ByVal val As Integer)
+        Set(ByVal val As Decimal)
             deferedGC = val
         End Set
     End Property

@@ -23,6 +23,7 @@ Public Class FrmFlexConsole
             Call InsertInitialLogEvent()
             Call LoadLogs() ' Call loadlogs sub to load datagrid on form load
             txtVersion.Text = "Version: " + My.Application.Info.Version.ToString
+            da.TestConnection() ' Test database connection
             ' update status bar label
             statusbarlbl.Text = "ElroNix Connect....Connection to Flex Server Established"
         Catch ex As Exception
@@ -181,8 +182,8 @@ Public Class FrmFlexConsole
         On Error Resume Next
         ' Disposing the icon first removes it from the notification area before the process ends.
         NotifyIcon1.Dispose() ' dispose notifyIcon
-        ' Exit goes through these Application calls because FormClosing below cancels every close,
-        ' so closing the form can never end the program.
+        ' Exit goes through these Application calls because FormClosing below cancels every close
+        ' but a shutdown's, so closing the form does not end the program.
         Application.ExitThread()
         Application.Exit()
     End Sub
@@ -213,6 +214,7 @@ Public Class FrmFlexConsole
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub CmdTransferInv_Click(sender As System.Object, e As System.EventArgs) Handles cmdTransferInv.Click
+        Dim scheduled As Boolean = Timer1.Enabled ' a stopped schedule stays stopped
         Try
             Call ResetStatusBar() ' return the status bar to its default values
             ' Stop then Start restarts the countdown from zero. For example, a manual invoice
@@ -224,9 +226,9 @@ Public Class FrmFlexConsole
             ' call invoice sync
             Call CallInvoiceSync()
             Call LoadLogs() ' Load event log control
-            Timer1.Start() ' start the automated export
+            If scheduled Then Timer1.Start() ' start the automated export
         Catch ex As Exception
-            Timer1.Start() ' start the automated export
+            If scheduled Then Timer1.Start() ' start the automated export
             ShowTouchPrompt("Error Connecting ElroNix Connect Server" + Environment.NewLine + Environment.NewLine + "Technical Description: " + ex.Message, "ElroNix", True, "OK", "", False, 0, True)
         End Try
     End Sub
@@ -255,6 +257,7 @@ Public Class FrmFlexConsole
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub CmdTransferInvD_Click(sender As System.Object, e As System.EventArgs) Handles cmdTransferInvD.Click
+        Dim scheduled As Boolean = Timer2.Enabled ' a stopped schedule stays stopped
         Try
             Call ResetStatusBar() ' return the status bar to its default values
             Timer2.Stop() 'pause the automated transfer until this is complete
@@ -263,9 +266,9 @@ Public Class FrmFlexConsole
             ' call invoice details sync
             Call CallInvoiceDetailSync()
             Call LoadLogs() ' Load event log control
-            Timer2.Start() 'Restart the automated export
+            If scheduled Then Timer2.Start() 'Restart the automated export
         Catch ex As Exception
-            Timer2.Start() 'Restart the automated export
+            If scheduled Then Timer2.Start() 'Restart the automated export
             ShowTouchPrompt("Error Connecting ElroNix Connect Server" + Environment.NewLine + Environment.NewLine + "Technical Description: " + ex.Message, "ElroNix", True, "OK", "", False, 0, True)
         End Try
     End Sub
@@ -294,6 +297,7 @@ Public Class FrmFlexConsole
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub CmdTransferOrd_Click(sender As System.Object, e As System.EventArgs) Handles cmdTransferOrd.Click
+        Dim scheduled As Boolean = Timer3.Enabled ' a stopped schedule stays stopped
         Try
             Call ResetStatusBar() ' return the status bar to its default values
             Timer3.Stop() 'pause the automated transfer until this is complete
@@ -302,9 +306,9 @@ Public Class FrmFlexConsole
             ' call orders sync
             Call CallOrderSync()
             Call LoadLogs() ' Load event log control
-            Timer3.Start() 'Restart the automated export
+            If scheduled Then Timer3.Start() 'Restart the automated export
         Catch ex As Exception
-            Timer3.Start() 'Restart the automated export
+            If scheduled Then Timer3.Start() 'Restart the automated export
             ShowTouchPrompt("Error Connecting ElroNix Connect Server" + Environment.NewLine + Environment.NewLine + "Technical Description: " + ex.Message, "ElroNix", True, "OK", "", False, 0, True)
         End Try
     End Sub
@@ -333,6 +337,7 @@ Public Class FrmFlexConsole
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub CmdTransferOrdD_Click(sender As System.Object, e As System.EventArgs) Handles cmdTransferOrdD.Click
+        Dim scheduled As Boolean = Timer4.Enabled ' a stopped schedule stays stopped
         Try
             Call ResetStatusBar() ' return the status bar to its default values
             Timer4.Stop() 'pause the automated transfer until this is complete
@@ -341,7 +346,7 @@ Public Class FrmFlexConsole
             ' call order details sync
             Call CallOrderDetailSync()
             Call LoadLogs() ' Load event log control
-            Timer4.Start() 'Restart the automated export
+            If scheduled Then Timer4.Start() 'Restart the automated export
         Catch ex As Exception
             ShowTouchPrompt("Error Connecting ElroNix Connect Server" + Environment.NewLine + Environment.NewLine + "Technical Description: " + ex.Message, "ElroNix", True, "OK", "", False, 0, True)
         End Try
@@ -371,6 +376,7 @@ Public Class FrmFlexConsole
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub CmdTransferTC_Click(sender As System.Object, e As System.EventArgs) Handles cmdTransferTC.Click
+        Dim scheduled As Boolean = Timer5.Enabled ' a stopped schedule stays stopped
         Try
             Call ResetStatusBar() ' return the status bar to its default values
             Timer5.Stop() 'pause the automated transfer until this is complete
@@ -379,7 +385,7 @@ Public Class FrmFlexConsole
             ' call time clock logs sync
             Call CallTCSync()
             Call LoadLogs() ' Load event log control
-            Timer5.Start() 'Restart the automated export
+            If scheduled Then Timer5.Start() 'Restart the automated export
         Catch ex As Exception
             ShowTouchPrompt("Error Connecting ElroNix Connect Server" + Environment.NewLine + Environment.NewLine + "Technical Description: " + ex.Message, "ElroNix", True, "OK", "", False, 0, True)
         End Try
@@ -409,6 +415,7 @@ Public Class FrmFlexConsole
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub CmdTransferSReads_Click(sender As System.Object, e As System.EventArgs) Handles cmdTransferSReads.Click
+        Dim scheduled As Boolean = Timer6.Enabled ' a stopped schedule stays stopped
         Try
             Call ResetStatusBar() ' return the status bar to its default values
             Timer6.Stop() 'pause the automated transfer until this is complete
@@ -417,7 +424,7 @@ Public Class FrmFlexConsole
             ' call SReads sync
             Call CallSRSync()
             Call LoadLogs() ' Load event log control
-            Timer6.Start() 'Restart the automated export
+            If scheduled Then Timer6.Start() 'Restart the automated export
         Catch ex As Exception
             ShowTouchPrompt("Error Connecting ElroNix Connect Server" + Environment.NewLine + Environment.NewLine + "Technical Description: " + ex.Message, "ElroNix", True, "OK", "", False, 0, True)
         End Try
@@ -765,9 +772,10 @@ Public Class FrmFlexConsole
     ''' <remarks></remarks>
     Private Sub FrmRTCFlexConsole_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Try
-            ' Every close request is cancelled whatever its reason, so the close box only hides
-            ' the console and the scheduled transfers keep running. Exit on the tool strip is the
-            ' only way out.
+            ' A log off or shutdown is let through. Every other close request is cancelled, so the
+            ' close box only hides the console and the scheduled transfers keep running. Exit on
+            ' the tool strip is the user's way out.
+            If e.CloseReason = CloseReason.WindowsShutDown Then Exit Sub
             e.Cancel = True
             Me.Hide()
             Me.WindowState = FormWindowState.Minimized ' send it to system tray
