@@ -523,12 +523,11 @@ Public Class ClsInvoiceDetails
     Public Function GetNonSyncedInvoiceDetails() As DataSet
         Try
 
-            ' This local da hides the MySqlDataAdapter field of the same name. The field and the
-            ' shared connection are not used on this path.
-            Dim da As New DataLayer.DataAccess(connString)
+            ' The adapter field and the shared connection are not used on this path.
+            Dim myDA As New DataLayer.DataAccess(connString)
 
             ' The procedure takes no arguments, so Nothing is passed as the parameter list.
-            Return da.GetDataSet("usp_SelectNonSyncedInvoiceDetails", CommandType.StoredProcedure, Nothing)
+            Return myDA.GetDataSet("usp_SelectNonSyncedInvoiceDetails", CommandType.StoredProcedure, Nothing)
 
         Catch myEX As Exception
             Throw myEX

@@ -53,8 +53,7 @@ Public Class ClsNullRowHelper
         If dr.IsNull(col) = True Then
             Return Now
         Else
-            Dim d As Date = CDate(dr(col))
-            Return d
+            Return CDate(dr(col))
         End If
 
     End Function

@@ -408,10 +408,9 @@ Public Class ClsOrders
     ''' </summary>
     Public Sub Insert(ByVal order As ClsOrders, ByVal details As ClsOrderDetails())
         Try
-            ' This local DataAccess hides the class-level MySqlDataAdapter of the same name for
-            ' the rest of this method. Its PerformCommandTrans runs usp_InsertOrder together with
-            ' the queued command arrays built below.
-            Dim da As New DataAccess(connString)
+            ' Its PerformCommandTrans runs usp_InsertOrder together with the queued command
+            ' arrays built below.
+            Dim myDA As New DataAccess(connString)
 
             ' A VB upper bound of 52 gives 53 slots, one per usp_InsertOrder argument. Names must
             ' match the procedure's parameters.
@@ -588,7 +587,7 @@ Public Class ClsOrders
             End If
 
             'insert order
-            da.PerformCommandTrans("usp_InsertOrder", CommandType.StoredProcedure, arParams, arrayCmdText, arrayCmdType, arrayParams)
+            myDA.PerformCommandTrans("usp_InsertOrder", CommandType.StoredProcedure, arParams, arrayCmdText, arrayCmdType, arrayParams)
 
 
         Catch ex As Exception
@@ -749,7 +748,6 @@ Public Class ClsOrders
     ''' </summary>
     Public Function GetOrderByID(ByVal id As Integer) As ClsOrders
         Try
-            Dim order = New ClsOrders(connString)
             For Each dr As DataRow In GetDataSet(id).Tables(0).Rows
                 Return GetOrderByDR(dr)
             Next
@@ -766,13 +764,13 @@ Public Class ClsOrders
     ''' </summary>
     Public Function GetDataSet(Optional ByVal id As Integer = 0) As DataSet
         Try
-            Dim da As New DataAccess(connString)
+            Dim myDA As New DataAccess(connString)
             If id = 0 Then
-                Return da.GetDataSet("usp_SelectAllOrders", CommandType.StoredProcedure, Nothing)
+                Return myDA.GetDataSet("usp_SelectAllOrders", CommandType.StoredProcedure, Nothing)
             Else
                 Dim arParams(0) As MySqlParameter
                 arParams(0) = New MySqlParameter("ID", id)
-                Return da.GetDataSet("usp_SelectOrderByNumber", CommandType.StoredProcedure, arParams)
+                Return myDA.GetDataSet("usp_SelectOrderByNumber", CommandType.StoredProcedure, arParams)
             End If
         Catch ex As Exception
             Throw ex
@@ -835,8 +833,8 @@ Public Class ClsOrders
 
     Public Function GetNonSyncedOrders() As DataSet
         Try
-            Dim da As New DataAccess(connString)
-            Return da.GetDataSet("usp_SelectNonSyncedOrders", CommandType.StoredProcedure, Nothing)
+            Dim myDA As New DataAccess(connString)
+            Return myDA.GetDataSet("usp_SelectNonSyncedOrders", CommandType.StoredProcedure, Nothing)
         Catch ex As Exception
             Throw ex
         End Try

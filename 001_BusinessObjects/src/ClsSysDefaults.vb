@@ -2026,7 +2026,7 @@ Public Class ClsSysDefaults
     ''' copied in turn: with several rows the last one wins, and with no rows the result keeps its
     ''' defaults of False, 0 and Nothing.
     ''' </summary>
-    Public Function [GetSingleItem]() As ClsSysDefaults
+    Public Function GetSingleItem() As ClsSysDefaults
         Try
             ' The new instance gets the same connection string, so it can save or reload on its
             ' own.
@@ -2240,7 +2240,7 @@ Public Class ClsSysDefaults
     ''' setting on the returned object keeps its default. The full select still runs, and as in
     ''' GetSingleItem the last row wins.
     ''' </summary>
-    Public Function [GetSingleItemPromo]() As ClsSysDefaults
+    Public Function GetSingleItemPromo() As ClsSysDefaults
         Try
             Dim ssd As New ClsSysDefaults(connString)
             Dim myDR As DataRow
@@ -2275,11 +2275,10 @@ Public Class ClsSysDefaults
     ''' Returns a new instance with only sdPath and sdSizeMode filled. All other settings keep their
     ''' defaults.
     ''' </summary>
-    Public Function [GetSingleItemFiltered]() As ClsSysDefaults
+    Public Function GetSingleItemFiltered() As ClsSysDefaults
         Try
             Dim ssd As New ClsSysDefaults(connString)
             Dim myDR As DataRow
-            Dim nullHelper As New ClsNullRowHelper
             ds = GetDataSet()
             For Each myDR In ds.Tables(0).Rows
                 ssd.sdPath = myDR("Path").ToString
@@ -2294,11 +2293,10 @@ Public Class ClsSysDefaults
     ''' <summary>
     ''' Returns a new instance with only rtup filled. No other getter reads that column.
     ''' </summary>
-    Public Function [GetSingleItemRTUP]() As ClsSysDefaults
+    Public Function GetSingleItemRTUP() As ClsSysDefaults
         Try
             Dim ssd As New ClsSysDefaults(connString)
             Dim myDR As DataRow
-            Dim nullHelper As New ClsNullRowHelper
             ds = GetDataSet()
             For Each myDR In ds.Tables(0).Rows
                 ssd.rtup = myDR("RTUP").ToString
@@ -2312,7 +2310,7 @@ Public Class ClsSysDefaults
     ''' <summary>
     ''' Returns a new instance with only UomDis filled.
     ''' </summary>
-    Public Function [GetSingleItemUOMDis]() As ClsSysDefaults
+    Public Function GetSingleItemUOMDis() As ClsSysDefaults
         Try
             Dim ssd As New ClsSysDefaults(connString)
             Dim myDR As DataRow
@@ -2337,9 +2335,8 @@ Public Class ClsSysDefaults
     ''' </summary>
     Public Function GetDataSet()
         Try
-            ' A ConnectionState of 0 is Closed. An open connection is reused here instead of being
-            ' opened a second time.
-            If conn.State = 0 Then conn.Open()
+            ' An open connection is reused here instead of being opened a second time.
+            If conn.State = ConnectionState.Closed Then conn.Open()
             cmd.Connection = conn
             cmd.CommandType = CommandType.StoredProcedure
             cmd.CommandText = "usp_SelectSystemDefaults"
@@ -2362,11 +2359,10 @@ Public Class ClsSysDefaults
     ''' Reads only the ready welcome text, but the full select still runs. Reading several texts
     ''' through these single getters costs one round trip each.
     ''' </summary>
-    Public Function [GetSwipeWelcomeReady]() As ClsSysDefaults
+    Public Function GetSwipeWelcomeReady() As ClsSysDefaults
         Try
             Dim lds As New ClsSysDefaults(connString)
             Dim myDR As DataRow
-            Dim nullHelper As New ClsNullRowHelper
             ' This local ds hides the field of the same name but holds the same DataSet that
             ' GetDataSet returns. The next read on this instance clears it.
             Dim ds As DataSet = GetDataSet()
@@ -2383,11 +2379,10 @@ Public Class ClsSysDefaults
     ''' Reads only the closed welcome text from a full select. The other settings on the returned
     ''' object keep their defaults.
     ''' </summary>
-    Public Function [GetSwipeWelcomeClosed]() As ClsSysDefaults
+    Public Function GetSwipeWelcomeClosed() As ClsSysDefaults
         Try
             Dim lds As New ClsSysDefaults(connString)
             Dim myDR As DataRow
-            Dim nullHelper As New ClsNullRowHelper
             Dim ds As DataSet = GetDataSet()
             For Each myDR In ds.Tables(0).Rows
                 lds.sdpromoswipewelcometextclosed = myDR("PromoSwipeWelcomeTextClosed").ToString
@@ -2401,11 +2396,10 @@ Public Class ClsSysDefaults
     ''' <summary>
     ''' Reads only the swipe-complete text. The last row wins if the select returns several.
     ''' </summary>
-    Public Function [GetSwipeSuccess]() As ClsSysDefaults
+    Public Function GetSwipeSuccess() As ClsSysDefaults
         Try
             Dim lds As New ClsSysDefaults(connString)
             Dim myDR As DataRow
-            Dim nullHelper As New ClsNullRowHelper
             Dim ds As DataSet = GetDataSet()
             For Each myDR In ds.Tables(0).Rows
                 lds.sdpromoswipetextcomplete = myDR("PromoSwipeTextComplete").ToString
@@ -2419,11 +2413,10 @@ Public Class ClsSysDefaults
     ''' <summary>
     ''' Returns a new instance with only TikTag filled. Update does not send TikTag.
     ''' </summary>
-    Public Function [GetTikTag]() As ClsSysDefaults
+    Public Function GetTikTag() As ClsSysDefaults
         Try
             Dim ssd As New ClsSysDefaults(connString)
             Dim myDR As DataRow
-            Dim nullHelper As New ClsNullRowHelper
             ds = GetDataSet()
             For Each myDR In ds.Tables(0).Rows
                 ssd.TikTag = myDR("TikTag").ToString
@@ -2434,7 +2427,7 @@ Public Class ClsSysDefaults
         End Try
     End Function
 
-    Public Function [GetEmlPkg]() As ClsSysDefaults
+    Public Function GetEmlPkg() As ClsSysDefaults
         Try
             Dim ssd As New ClsSysDefaults(connString)
             Dim myDR As DataRow

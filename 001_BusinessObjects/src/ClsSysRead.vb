@@ -1109,11 +1109,9 @@ Public Class ClsSysRead
     ''' </summary>
     Public Function GetNonSyncedSReads() As DataSet
         Try
-            Dim conString As New DataAccess(connString)
+            Dim myDA As New DataAccess(connString)
 
-            Dim dta As DataSet = conString.GetDataSet("usp_SelectNonSyncedSReads", CommandType.StoredProcedure, Nothing)
-
-            Return dta
+            Return myDA.GetDataSet("usp_SelectNonSyncedSReads", CommandType.StoredProcedure, Nothing)
         Catch ex As Exception
             Throw ex
         End Try

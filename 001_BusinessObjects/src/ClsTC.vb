@@ -477,11 +477,9 @@ Public Class ClsTC
     Public Function GetNonSyncedTCs() As DataSet
 
         Try
-            Dim conString As New DataAccess(connString)
+            Dim myDA As New DataAccess(connString)
 
-            Dim dta As DataSet = conString.GetDataSet("usp_SelectNonSyncedTCs", CommandType.StoredProcedure, Nothing)
-
-            Return dta
+            Return myDA.GetDataSet("usp_SelectNonSyncedTCs", CommandType.StoredProcedure, Nothing)
         Catch ex As Exception
             Throw ex
         End Try
