@@ -12,7 +12,7 @@ Public Class FrmFlexConsole
     ' Declare instance of Event Class
     Dim Evnt As New ClsEvent(myConnString)
 
-    Private Sub FrmEvraTec_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
+    Private Sub FrmFlexConsole_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
         Try
             ' InsertInitialLogEvent and LoadLogs catch their own errors. This catch is therefore
             ' reached mainly when InitializeDataAccess or the lines after the calls throw. Evnt
@@ -441,8 +441,8 @@ Public Class FrmFlexConsole
             Try
                 Cursor = Cursors.WaitCursor ' load cursor
                 ' A new ClsFlex is created for every run. No instance is kept between transfers.
-                Dim ClsFlex As New ClsFlex(myConnString) ' instantiate Flex class
-                ClsFlex.SyncInvoices() ' call invoice sync
+                Dim flex As New ClsFlex(myConnString) ' instantiate Flex class
+                flex.SyncInvoices() ' call invoice sync
                 evntdesc = "Successful" ' store the event description
                 ' The success event is recorded only after the sync returns without throwing; a
                 ' failed sync records its own event in the catch below. RecordEvent catches its
@@ -485,8 +485,8 @@ Public Class FrmFlexConsole
             da.TestConnection() 'Test database connection
             Try
                 Cursor = Cursors.WaitCursor ' load cursor
-                Dim ClsFlex As New ClsFlex(myConnString) ' instantiate Flex class
-                ClsFlex.SyncInvoiceDetails() ' call invoice detail sync
+                Dim flex As New ClsFlex(myConnString) ' instantiate Flex class
+                flex.SyncInvoiceDetails() ' call invoice detail sync
                 evntdesc = "Successful" ' store the event description
                 Call RecordEvent() ' call record event subroutine
                 Cursor = Cursors.Default ' restore cursor
@@ -523,8 +523,8 @@ Public Class FrmFlexConsole
             da.TestConnection() 'Test database connection
             Try
                 Cursor = Cursors.WaitCursor ' load cursor
-                Dim ClsFlex As New ClsFlex(myConnString) ' instantiate Flex class
-                ClsFlex.SyncOrders() ' call orders sync
+                Dim flex As New ClsFlex(myConnString) ' instantiate Flex class
+                flex.SyncOrders() ' call orders sync
                 evntdesc = "Successful" ' store the event description
                 Call RecordEvent() ' call record event subroutine
                 Cursor = Cursors.Default ' restore cursor
@@ -562,8 +562,8 @@ Public Class FrmFlexConsole
             da.TestConnection() 'Test database connection
             Try
                 Cursor = Cursors.WaitCursor ' load cursor
-                Dim ClsFlex As New ClsFlex(myConnString) ' instantiate Flex class
-                ClsFlex.SyncOrderDetails() ' call orders detail sync
+                Dim flex As New ClsFlex(myConnString) ' instantiate Flex class
+                flex.SyncOrderDetails() ' call orders detail sync
                 evntdesc = "Successful" ' store the event description
                 Call RecordEvent() ' call record event subroutine
                 Cursor = Cursors.Default ' restore cursor
@@ -601,8 +601,8 @@ Public Class FrmFlexConsole
             da.TestConnection() 'Test database connection
             Try
                 Cursor = Cursors.WaitCursor ' load cursor
-                Dim ClsFlex As New ClsFlex(myConnString) ' instantiate Flex class
-                ClsFlex.SyncTCs() ' call TC sync
+                Dim flex As New ClsFlex(myConnString) ' instantiate Flex class
+                flex.SyncTCs() ' call TC sync
                 evntdesc = "Successful" ' store the event description
                 Call RecordEvent() ' call record event subroutine
                 Cursor = Cursors.Default ' restore cursor
@@ -639,8 +639,8 @@ Public Class FrmFlexConsole
             da.TestConnection() 'Test database connection
             Try
                 Cursor = Cursors.WaitCursor ' load cursor
-                Dim ClsFlex As New ClsFlex(myConnString) ' instantiate Flex class
-                ClsFlex.SyncSReads() ' call SReads sync
+                Dim flex As New ClsFlex(myConnString) ' instantiate Flex class
+                flex.SyncSReads() ' call SReads sync
                 evntdesc = "Successful" ' store the event description
                 Call RecordEvent() ' call record event subroutine
                 Cursor = Cursors.Default ' restore cursor
@@ -728,7 +728,7 @@ Public Class FrmFlexConsole
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub RTConsole_Resize(sender As Object, e As System.EventArgs) Handles MyBase.Resize
+    Private Sub FrmFlexConsole_Resize(sender As Object, e As System.EventArgs) Handles MyBase.Resize
         Try
             ' Resize fires for every size change. Only the minimized state sends the console to
             ' the tray.
@@ -770,7 +770,7 @@ Public Class FrmFlexConsole
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub FrmRTCFlexConsole_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FrmFlexConsole_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Try
             ' A log off or shutdown is let through. Every other close request is cancelled, so the
             ' close box only hides the console and the scheduled transfers keep running. Exit on
